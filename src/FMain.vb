@@ -84,6 +84,7 @@ Public Class FMain
                 Call MReg.RootKey.SetValue("DatabaseLocation", strDatabase, RegistryValueKind.String)
             End If
         End If
+        Call MReg.WCDCloseKey()
         Me.Close()
     End Sub
 End Class
