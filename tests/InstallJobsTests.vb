@@ -120,8 +120,17 @@ Public Class InstallJobsTests
         XDoTool("mousemove --window " & strWindow & " 175 296 click 1")
     End Sub
 
+    ''' <summary>
+    ''' xdotool's search stops with an X error, finding nothing, when a window closes during its scan,
+    ''' so it is asked again.
+    ''' </summary>
     Private Shared Function FindWindow(ByVal strTitle As String) As String
-        Return XDoTool("search --sync --onlyvisible --name ""^" & strTitle & "$""").Split(ControlChars.Lf)(0)
+        Dim strWindow As String = ""
+        For intTry As Integer = 1 To 10
+            strWindow = XDoTool("search --sync --onlyvisible --name ""^" & strTitle & "$""").Split(ControlChars.Lf)(0)
+            If strWindow <> "" Then Exit For
+        Next
+        Return strWindow
     End Function
 
     Private Shared Function XDoTool(ByVal strArguments As String) As String
