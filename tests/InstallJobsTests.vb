@@ -1,6 +1,6 @@
 ''' <summary>
-''' Each job runs the built EvveNor.exe under mono with a HOME and a registry folder of its own, and
-''' answers its windows with xdotool by title.
+''' Each job runs the built EvveNor.exe under mono with a HOME of its own and a fresh registry folder,
+''' or the one that Seed writes, and answers its windows with xdotool by title.
 ''' </summary>
 Public Class InstallJobsTests
     Implements IDisposable
