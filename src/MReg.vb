@@ -10,7 +10,8 @@ Module MReg
         If regkeyRoot Is Nothing Then
             regkeyRoot = My.Computer.Registry.LocalMachine.CreateSubKey(ROOT_KEY, RegistryKeyPermissionCheck.ReadWriteSubTree)
         Else
-            ' Later calls reopen the key writable and replace the cached reference.
+            ' Later calls close the cached key, then reopen it writable in its place.
+            regkeyRoot.Close()
             regkeyRoot = My.Computer.Registry.LocalMachine.OpenSubKey(ROOT_KEY, True)
         End If
         Return regkeyRoot
