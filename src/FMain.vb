@@ -49,6 +49,7 @@ Public Class FMain
                     End If
                 End If
             End With
+            fd.Dispose()
 
             strDatabase = strNewDatabaseLoc & "\cablebase.sdf"
 
