@@ -27,7 +27,6 @@ Public Class FDeploy
         Timer1.Enabled = False
 
         Dim fi As FileInfo
-        Dim strResponse As String = ""
 
         fi = New System.IO.FileInfo(m_strDatabaseLocation)
         lblLastWrite.Text = fi.LastWriteTime.ToString
