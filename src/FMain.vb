@@ -85,7 +85,7 @@ Public Class FMain
                 Call MReg.RootKey.SetValue("DatabaseLocation", strDatabase, RegistryValueKind.String)
             End If
         End If
-        Call MReg.WCDCloseKey()
+        Call MReg.CloseRootKey()
         Me.Close()
     End Sub
 End Class

@@ -17,7 +17,7 @@ Module MReg
         Return regkeyRoot
     End Function
 
-    Friend Sub WCDCloseKey()
+    Friend Sub CloseRootKey()
         Try
             ' Errors are ignored, including a call before RootKey has ever run.
             regkeyRoot.Close()
